@@ -292,8 +292,8 @@ Public Class Form_Main
 
         '---------------------------------------------------------------------------
 
-        NotifyIcon_CPU.Visible = True
-        NotifyIcon_GFX.Visible = True
+        NotifyIcon_CPU.Visible = PRV_CPU_PRC
+        NotifyIcon_GFX.Visible = PRV_CPU_GFX
 
         '---------------------------------------------------------------------------
         'Load ended
@@ -307,6 +307,7 @@ ExitIt:
     End Sub
 
     Public Sub Donate_Set()
+        TSM_Donate.Visible = Not PRG_Donate
     End Sub
 
     Private Sub Timer_Update_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Update.Tick

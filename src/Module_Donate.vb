@@ -8,6 +8,7 @@ Module Module_Donate
     Public DAT_Bundle_Wait As Boolean = False
 
     Public PRG_Donate_Mobile_URL As String = "http://pay.text2pay.com/?pub_id=YOUR_PUB_ID&brand_id=YOUR_BRAND_ID&campaign_id=YOUR_CAMPAIGN_ID"
+    Public PRG_Donate_PayPal_URL As String = "https://www.paypal.com/cgi-bin/webscr?cmd=_donations&business=YOUR_PAYPAL_ID&item_name=YOUR_ITEM_NAME"
 
     Private PRV_DonateCheckURL As String = "http://www.donations.example/donateck.aspx"
 
@@ -20,6 +21,10 @@ Module Module_Donate
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         End While
+    End Sub
+
+    Public Sub Donate_Bundle_Verify(ByVal my_Installed As Boolean)
+        Config_Save("BIlicense", PRG_KEY_BUNDLE, "", True)
     End Sub
 
     Public Function Donate_Check(ByVal my_Days As Integer) As Boolean

@@ -1,0 +1,2 @@
+Stand-in for the donation check server: it refuses every registration.
+#MPS.DCK.NF#
