@@ -35,6 +35,12 @@ Friend Module Harness
         For i As Integer = 0 To settings.Length - 1 Step 2
             Config_Save(settings(i), settings(i + 1), "", False, False)
         Next
+        Return Restart()
+    End Function
+
+    ''' <summary>Closes the main form, if open, and shows it anew with the settings as they are.</summary>
+    Public Function Restart() As Form_Main
+        My_CPU_Monitor.My.MyProject.Forms.Form_Main = Nothing
         Dim main As Form_Main = My_CPU_Monitor.My.MyProject.Forms.Form_Main
         main.Show()
         main.Timer_Update.Enabled = False

@@ -34,4 +34,80 @@ Public Class TrayMenuTests
         Assert.Equal("666", Setting("blinkValue"))
         Assert.False(main.TSM_Blink_85.Checked)
     End Sub
+
+    <Fact>
+    Public Sub StyleItemsSwitchAndSaveTheStyle()
+        Dim main As Form_Main = Start()
+        Assert.True(main.TSM_CPU_Style_Gradient.Checked)
+
+        main.TSM_CPU_Style_Rainbow.PerformClick()
+        Assert.True(main.TSM_CPU_Style_Rainbow.Checked)
+        Assert.False(main.TSM_CPU_Style_Gradient.Checked)
+        Assert.Equal("R", Setting("iconCPUstyle"))
+
+        main.TSM_CPU_Style_Gradient.PerformClick()
+        Assert.False(main.TSM_CPU_Style_Rainbow.Checked)
+        Assert.Equal("G", Setting("iconCPUstyle"))
+    End Sub
+
+    <Fact>
+    Public Sub HidesOneIconButNeverBoth()
+        Dim main As Form_Main = Start()
+
+        main.TSM_HIDE_CPU_G.PerformClick()
+        Assert.False(main.NotifyIcon_GFX.Visible)
+        Assert.True(main.TSM_HIDE_CPU_G.Checked)
+        Assert.Equal("N", Setting("iconCPUGFX"))
+
+        Dim told As List(Of String) = Answered(Sub() main.TSM_HIDE_CPU_P.PerformClick())
+        Assert.Equal({"At least one icon should be visible!"}, told)
+        Assert.True(main.NotifyIcon_CPU.Visible)
+        Assert.False(main.TSM_HIDE_CPU_P.Checked)
+        Assert.Equal("", Setting("iconCPUPRC"))
+
+        main.TSM_HIDE_CPU_G.PerformClick()
+        Assert.True(main.NotifyIcon_GFX.Visible)
+        Assert.Equal("Y", Setting("iconCPUGFX"))
+    End Sub
+
+    <Fact>
+    Public Sub AutostartItemAddsAndRemovesTheRunValue()
+        Dim main As Form_Main = Start()
+        Dim run As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(RunKey)
+        Assert.False(main.TSM_Autostart.Checked)
+
+        main.TSM_Autostart.PerformClick()
+        Assert.True(main.TSM_Autostart.Checked)
+        Assert.Equal(Chr(34) & Application.ExecutablePath & Chr(34), run.GetValue(PRG_Name))
+
+        ' A new start finds the value and checks the item.
+        main = Restart()
+        Assert.True(main.TSM_Autostart.Checked)
+
+        main.TSM_Autostart.PerformClick()
+        Assert.False(main.TSM_Autostart.Checked)
+        Assert.Null(run.GetValue(PRG_Name))
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheProgramData()
+        Dim main As Form_Main = Start()
+
+        main.TSM_About.PerformClick()
+
+        Dim about As Form_About = My_CPU_Monitor.My.MyProject.Forms.Form_About
+        Assert.True(about.Visible)
+        Assert.Equal(PRG_Name & " v" & PRG_Version, about.Label_Title.Text)
+        Assert.Equal(PRG_Copyright & " - " & WEB_Site_URL, about.Label_C.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ExitClosesTheProgram()
+        Dim main As Form_Main = Start()
+
+        main.TSM_Exit.PerformClick()
+
+        Assert.True(PRG_Exit)
+        Assert.True(main.IsDisposed)
+    End Sub
 End Class
