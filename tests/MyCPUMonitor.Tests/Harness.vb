@@ -9,13 +9,27 @@ Imports System.Reflection
 ''' </summary>
 Friend Module Harness
 
-    Public Sub Reset()
+    ''' <summary>Disposes the program's forms, and with them its tray icons.</summary>
+    Public Sub CloseForms()
+        ' Mono's NotifyIcon does not join the form's container, so the form leaves its icons to
+        ' the finalizer, which fails once the display is gone.
+        For Each main As Form_Main In Started
+            main.NotifyIcon_CPU.Dispose()
+            main.NotifyIcon_GFX.Dispose()
+        Next
+        Started.Clear()
         With My_CPU_Monitor.My.MyProject.Forms
             .Form_Main = Nothing
             .Form_About = Nothing
             .Form_Donate = Nothing
             .Form_Bundle_Q = Nothing
         End With
+    End Sub
+
+    Private ReadOnly Started As New List(Of Form_Main)
+
+    Public Sub Reset()
+        CloseForms()
         Init_PRG_Data(Application.ExecutablePath)
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\" & PRG_Name, False)
         Microsoft.Win32.Registry.CurrentUser.CreateSubKey(RunKey).DeleteValue(PRG_Name, False)
@@ -42,6 +56,7 @@ Friend Module Harness
     Public Function Restart() As Form_Main
         My_CPU_Monitor.My.MyProject.Forms.Form_Main = Nothing
         Dim main As Form_Main = My_CPU_Monitor.My.MyProject.Forms.Form_Main
+        Started.Add(main)
         main.Show()
         main.Timer_Update.Enabled = False
         Return main
@@ -89,6 +104,15 @@ Friend Module Harness
         GetType(Form_Main).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {Nothing, EventArgs.Empty})
     End Sub
 End Module
+
+''' <summary>Leaves no form of the program behind a test: an icon left to the finalizer fails the run.</summary>
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseForms()
+    End Sub
+End Class
 
 ''' <summary>Answers the program's requests on localhost:1958, where the Debug build sends them.</summary>
 Friend Class StubServer

@@ -1,4 +1,5 @@
 Public Class TrayMenuTests
+    Inherits ProgramTest
 
     <Fact>
     Public Sub StartsWithSavedSettings()
