@@ -94,7 +94,8 @@ Module Module_CPU
 
 #Region "Start-up"
     Public Sub Hide_Form(ByVal my_Form As Form)
-        my_Form.Opacity = 0
+        my_Form.StartPosition = FormStartPosition.Manual
+        my_Form.Location = New Point(-32000, -32000)
     End Sub
 
     Public Function Admin_Rights_Check() As Boolean

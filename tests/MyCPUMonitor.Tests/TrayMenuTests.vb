@@ -37,6 +37,25 @@ Public Class TrayMenuTests
     End Sub
 
     <Fact>
+    Public Sub TickBlinksAndWarnsPastTheThresholds()
+        Dim main As Form_Main = Start()
+        Dim blank As Drawing.Icon = GetType(Form_Main).GetField("PRV_IconBlank", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main)
+
+        ' Thresholds below any reading, set through the items' own handler.
+        main.TSM_Blink_80.Tag = "-2"
+        main.TSM_Blink_80.PerformClick()
+        main.TSM_Warning_80.Tag = "-2"
+        main.TSM_Warning_80.PerformClick()
+        Tick(main, "Timer_CPU_Tick")
+
+        ' The first blinking tick blanks the percentage icon only.
+        Assert.Same(blank, main.NotifyIcon_CPU.Icon)
+        Assert.NotSame(blank, main.NotifyIcon_GFX.Icon)
+        Assert.StartsWith("Warning! High CPU usage! [", main.NotifyIcon_CPU.BalloonTipTitle)
+        Assert.Equal("", main.NotifyIcon_GFX.BalloonTipTitle)
+    End Sub
+
+    <Fact>
     Public Sub StyleItemsSwitchAndSaveTheStyle()
         Dim main As Form_Main = Start()
         Assert.True(main.TSM_CPU_Style_Gradient.Checked)
