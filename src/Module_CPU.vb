@@ -60,11 +60,7 @@ Module Module_CPU
     End Sub
 
     Public Function Registry_ReadKey(ByVal my_Key As String, ByVal my_Name As String) As String
-        Try
-            Return My.Computer.Registry.GetValue(my_Key.TrimEnd("\"c), my_Name, Nothing)
-        Catch ex As Exception
-            Return Nothing
-        End Try
+        Return My.Computer.Registry.GetValue(my_Key, my_Name, Nothing)
     End Function
 
     Public Sub Update_LOG(ByVal my_Text As String, ByVal my_Flag As Boolean, ByVal my_File As String, ByVal my_Show As Boolean)
