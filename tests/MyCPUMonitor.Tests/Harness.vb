@@ -88,14 +88,6 @@ Friend Module Harness
         Return texts
     End Function
 
-    Public Sub Pump(ByVal milliseconds As Integer)
-        Dim until As Date = Now.AddMilliseconds(milliseconds)
-        While Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
-
     Public Function IsOpen(Of T As Form)() As Boolean
         Return Application.OpenForms.OfType(Of T).Any(Function(f) f.Visible)
     End Function
