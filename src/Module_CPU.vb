@@ -34,7 +34,7 @@ Module Module_CPU
     Private PRV_MD5_EXE As String = ""
     Private PRV_Proxy As Net.WebProxy = Nothing
 
-    Private Const PRV_RunKey As String = "HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run"
+    Private Const PRV_RunKey As String = "Software\Microsoft\Windows\CurrentVersion\Run"
 
     Public Sub Init_PRG_Data(ByVal my_Path As String)
         Dim my_Info As FileVersionInfo = FileVersionInfo.GetVersionInfo(my_Path)
@@ -105,14 +105,14 @@ Module Module_CPU
     End Function
 
     Public Sub AutoStartup_Verify(ByVal my_Item As ToolStripMenuItem)
-        my_Item.Checked = My.Computer.Registry.GetValue(PRV_RunKey, PRG_Name, Nothing) IsNot Nothing
+        my_Item.Checked = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\" & PRV_RunKey, PRG_Name, Nothing) IsNot Nothing
     End Sub
 
     Public Sub AutoStartup_AddRemove(ByVal my_Item As ToolStripMenuItem)
         If my_Item.Checked Then
-            My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(PRG_Name, False)
+            My.Computer.Registry.CurrentUser.OpenSubKey(PRV_RunKey, True).DeleteValue(PRG_Name, False)
         Else
-            My.Computer.Registry.SetValue(PRV_RunKey, PRG_Name, """" & Application.ExecutablePath & """")
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\" & PRV_RunKey, PRG_Name, """" & Application.ExecutablePath & """")
         End If
 
         my_Item.Checked = Not my_Item.Checked
