@@ -105,7 +105,7 @@ Module Module_CPU
     End Function
 
     Public Sub AutoStartup_Verify(ByVal my_Item As ToolStripMenuItem)
-        my_Item.Checked = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\" & PRV_RunKey, PRG_Name, Nothing) IsNot Nothing
+        my_Item.Checked = Registry_ReadKey("HKEY_CURRENT_USER\" & PRV_RunKey, PRG_Name) IsNot Nothing
     End Sub
 
     Public Sub AutoStartup_AddRemove(ByVal my_Item As ToolStripMenuItem)
