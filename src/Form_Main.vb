@@ -395,7 +395,7 @@ ExitIt:
         CPU_Bitmap = ImageList_Various.Images.Item(0)
 
         'load icons - mini GFX
-        For x = 0 To 16
+        For x = 0 To PRV_Size_Mini_H
             ' Both lists are keyed from _16 at index 0 down to _00 at index 16, which matches the
             ' tick formula where 100% gives index 0.
             If PRV_CPU_Style = "R" Then
