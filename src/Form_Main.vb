@@ -577,6 +577,8 @@ ExitIt:
 
     Private Sub TSM_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM_Exit.Click
         PRG_Exit = True
+        NotifyIcon_CPU.Visible = False
+        NotifyIcon_GFX.Visible = False
         Me.Close()
     End Sub
 

@@ -129,5 +129,7 @@ Public Class TrayMenuTests
 
         Assert.True(PRG_Exit)
         Assert.True(main.IsDisposed)
+        Assert.False(main.NotifyIcon_CPU.Visible)
+        Assert.False(main.NotifyIcon_GFX.Visible)
     End Sub
 End Class
